@@ -256,7 +256,7 @@ Public Class Form1
         Dim readerfb As FbDataReader
         Dim base As String
         Dim ban1 As Boolean = False
-        ruta = "C:/Microsip dato/System/CONFIG.FDB"
+        ruta = "C:/Microsip datos/System/CONFIG.FDB"
 
         If tscbBusqueda.Text = "-Todos-" Then
             dgvEmpresas.Rows.Clear()
@@ -711,7 +711,7 @@ Public Class Form1
         'obtenemos la fila
         Dim fila As Integer = dgvEmpresas.CurrentRow.Index.ToString
         'aqui debemos conformar la ruta del fdb y cargarlo al fbCommand
-        ruta = "C:/Microsip dato/" & dgvEmpresas.Rows(fila).Cells(1).Value.ToString & ".FDB"
+        ruta = "C:/Microsip datos/" & dgvEmpresas.Rows(fila).Cells(1).Value.ToString & ".FDB"
         MsgBox(ruta)
         Dim cmd As MySqlCommand
         Dim reader As MySqlDataReader
@@ -1007,7 +1007,7 @@ Public Class Form1
         Dim readerfb As FbDataReader
         Dim base As String
         Dim ban1 As Boolean = False
-        ruta = "C:/Microsip dato/System/CONFIG.FDB"
+        ruta = "C:/Microsip datos/System/CONFIG.FDB"
 
         dgvEmpresas.Rows.Clear()
         'PRIMERO HAREMOS UN CICLO QUE VALLA GENERANDO LAS QUERYS PARA VALIDAR QUE EXISTAN LAS DB EN LAS EMPRESAS

@@ -38,6 +38,7 @@ Module mod_con
         'Servidor Version Fire Bird  
         cb.ServerType = FbServerType.Default
 
+        cb.DataSource = "localhost"
         cb.UserID = "sysdba"
         cb.Password = "YOUR_FIREBIRD_PASSWORD"
         cb.Dialect = 3
