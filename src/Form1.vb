@@ -494,6 +494,7 @@ Public Class Form1
         Dim r As Boolean = False
         Dim base As String
         Dim id_ip, id_contador, id_empresa As Integer
+        ruta = "C:/Microsip datos/System/CONFIG.FDB"
 
         If dgvConfigEmpresa.Rows.Count = 0 Then
             MessageBox.Show("NO existen datos que guardar", "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)

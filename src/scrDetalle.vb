@@ -319,9 +319,7 @@ Public Class scrDetalle
         For Each row As DataGridViewRow In Me.dgvRegistro.Rows
             ' An empty cell compares equal to "" here, so months with no amount are skipped.
             If row.Cells(5).Value <> "" Then
-                ' Assigning to Integer rounds to a whole number before saving. For example, 150.75
-                ' is stored as 151 and 150.50 as 150, while the on-screen total keeps the cents.
-                Dim pagoActua As Integer = 0
+                Dim pagoActua As Decimal = 0
                 pagoActua = Convert.ToDecimal(row.Cells(5).Value)
                 Try
                     Conexion_Global()
@@ -371,6 +369,14 @@ Public Class scrDetalle
             End If
         Next
         MessageBox.Show("Empresa Actualziada", "Quarelio Cobros 2.1 2018", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
+
+    Private Sub dgvRegistro_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvRegistro.CellDoubleClick
+        scrNota.lblIdEmp.Text = lblid.Text
+        scrNota.lblMes.Text = dgvRegistro.CurrentRow.Cells(1).Value.ToString
+        scrNota.lblAnio.Text = dgvRegistro.CurrentRow.Cells(0).Value.ToString
+        scrNota.tbNota.Text = CStr(dgvRegistro.CurrentRow.Cells(6).Value)
+        scrNota.Show()
     End Sub
 
     Private Sub lblCorreo_DoubleClick(sender As Object, e As EventArgs) Handles lblCorreo.DoubleClick

@@ -135,7 +135,7 @@ Public Class scrSeleccionaAnio
                         _conexionfb.Open()
                         ' The procedure takes the month's first and last day as "yyyy-mm-dd"
                         ' strings. It is opened and closed once per month.
-                        Dim loadcomand As FbCommand = New FbCommand("select * from BALANZACESAR (@fechainicio, @fechafinal);", _conexionfb)
+                        Dim loadcomand As FbCommand = New FbCommand("select * from BALANZAMARIO (@fechainicio, @fechafinal);", _conexionfb)
                         loadcomand.Parameters.AddWithValue("@fechainicio", fechainicio)
                         loadcomand.Parameters.AddWithValue("@fechafinal", fechafinal)
                         Dim reaload As FbDataReader = loadcomand.ExecuteReader
@@ -164,20 +164,18 @@ Public Class scrSeleccionaAnio
                     ' File.Create overwrites an existing file of the same name.
                     fs = File.Create(ruta + rfc + anio + mes + tipobal + "\" + rfc + anio + mes + tipobal + ".xml")
                     If cbTipoen.Text = "C" Then
-                        ' Complementary sends also carry FechaModBal. Mes and that date use i
-                        ' without padding, so month 3 gives Mes="3" and FechaModBal="2017-3-01".
-                        Dim texto As Byte() = New System.Text.UTF8Encoding(True).GetBytes("<BCE:Balanza xmlns:BCE=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion" & Chr(34) & " xmlns:xsi= " & Chr(34) & "http://www.w3.org/2001/XMLSchema-instance" & Chr(34) & " xsi:schemaLocation=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion/BalanzaComprobacion_1_3.xsd" & Chr(34) & " Version=" & Chr(34) & "1.3" & Chr(34) & " RFC=" & Chr(34) & rfc & Chr(34) & " Mes=" & Chr(34) & i & Chr(34) & " Anio=" & Chr(34) & cbAnio.Text & Chr(34) & " TipoEnvio=" & Chr(34) & cbTipoen.Text & Chr(34) & " FechaModBal=" & Chr(34) & cbAnio.Text & "-" & i & "-01" & Chr(34) & ">")
+                        ' Complementary sends also carry FechaModBal, the first day of the month.
+                        Dim texto As Byte() = New System.Text.UTF8Encoding(True).GetBytes("<BCE:Balanza xmlns:BCE=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion" & Chr(34) & " xmlns:xsi= " & Chr(34) & "http://www.w3.org/2001/XMLSchema-instance" & Chr(34) & " xsi:schemaLocation=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion/BalanzaComprobacion_1_3.xsd" & Chr(34) & " Version=" & Chr(34) & "1.3" & Chr(34) & " RFC=" & Chr(34) & rfc & Chr(34) & " Mes=" & Chr(34) & mes & Chr(34) & " Anio=" & Chr(34) & cbAnio.Text & Chr(34) & " TipoEnvio=" & Chr(34) & cbTipoen.Text & Chr(34) & " FechaModBal=" & Chr(34) & cbAnio.Text & "-" & mes & "-01" & Chr(34) & ">")
                         fs.Write(texto, 0, texto.Length)
                     Else
-                        Dim texto As Byte() = New System.Text.UTF8Encoding(True).GetBytes("<BCE:Balanza xmlns:BCE=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion" & Chr(34) & " xmlns:xsi= " & Chr(34) & "http://www.w3.org/2001/XMLSchema-instance" & Chr(34) & " xsi:schemaLocation=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion/BalanzaComprobacion_1_3.xsd" & Chr(34) & " Version=" & Chr(34) & "1.3" & Chr(34) & " RFC=" & Chr(34) & rfc & Chr(34) & " Mes=" & Chr(34) & i & Chr(34) & " Anio=" & Chr(34) & cbAnio.Text & Chr(34) & " TipoEnvio=" & Chr(34) & cbTipoen.Text & Chr(34) & ">")
+                        Dim texto As Byte() = New System.Text.UTF8Encoding(True).GetBytes("<BCE:Balanza xmlns:BCE=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion" & Chr(34) & " xmlns:xsi= " & Chr(34) & "http://www.w3.org/2001/XMLSchema-instance" & Chr(34) & " xsi:schemaLocation=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion/BalanzaComprobacion_1_3.xsd" & Chr(34) & " Version=" & Chr(34) & "1.3" & Chr(34) & " RFC=" & Chr(34) & rfc & Chr(34) & " Mes=" & Chr(34) & mes & Chr(34) & " Anio=" & Chr(34) & cbAnio.Text & Chr(34) & " TipoEnvio=" & Chr(34) & cbTipoen.Text & Chr(34) & ">")
                         fs.Write(texto, 0, texto.Length)
                     End If
                     For Each row As DataGridViewRow In dgvSum.Rows
-                        ' A row is skipped when its four amounts add up to zero. That includes
-                        ' offsetting values such as 100 and -100, not only all-zero rows.
-                        If Convert.ToDecimal(row.Cells(3).Value) + Convert.ToDecimal(row.Cells(4).Value) + Convert.ToDecimal(row.Cells(5).Value) + Convert.ToDecimal(row.Cells(6).Value) = 0 Then
+                        ' A row is skipped when all four amounts are zero.
+                        If Convert.ToDecimal(row.Cells(3).Value) = 0 And Convert.ToDecimal(row.Cells(4).Value) = 0 And Convert.ToDecimal(row.Cells(5).Value) = 0 And Convert.ToDecimal(row.Cells(6).Value) = 0 Then
                         Else
-                            colum1 = row.Cells(1).Value.ToString
+                            colum1 = row.Cells(2).Value.ToString
                             colum2 = row.Cells(3).Value.ToString
                             colum3 = row.Cells(4).Value.ToString
                             colum4 = row.Cells(5).Value.ToString
