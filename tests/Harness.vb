@@ -94,6 +94,11 @@ Public Module Harness
         target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {args.GetType()}, Nothing).Invoke(target, {args})
     End Sub
 
+    ''' <summary>The first cells of a row, as text, joined by spaces.</summary>
+    Public Function Line(row As DataGridViewRow, cells As Integer) As String
+        Return String.Join(" ", row.Cells.Cast(Of DataGridViewCell).Take(cells).Select(Function(c) CStr(c.Value)))
+    End Function
+
     ''' <summary>Double-clicks a company in the main list, as the user opens its detail.</summary>
     Public Function OpenDetail(base As String) As CobrosGo.scrDetalle
         Dim row = SelectRow(Forms.Form1.dgvEmpresas, 1, base)
