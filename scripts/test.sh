@@ -7,10 +7,11 @@ bash "$ROOT/scripts/servers.sh" reset
 mysql < "$ROOT/tests/seed.sql"
 dotnet build "$ROOT/tests/CobrosGo.Tests.vbproj" -nologo -v q
 if [ -z "$DISPLAY" ]; then
-  Xvfb :97 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  n=97; while [ -e /tmp/.X$n-lock ]; do n=$((n+1)); done
+  Xvfb :$n -screen 0 1280x1024x24 >/dev/null 2>&1 &
   XVFB=$!
   trap 'kill $XVFB' EXIT
-  export DISPLAY=:97
+  export DISPLAY=:$n
   sleep 1
 fi
 cd "$ROOT/tests/bin/Debug/net48"

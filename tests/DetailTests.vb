@@ -120,6 +120,7 @@ Public Class DetailTests
                     Dim enero = SelectRow(d.dgvRegistro, 1, "Enero")
                     Raise(d.dgvRegistro, "OnCellDoubleClick", New DataGridViewCellEventArgs(1, enero.Index))
                     Dim n = Forms.scrNota
+                    Assert.True(n.Visible)
                     Assert.Equal("1 Enero 2018 Llamar", String.Join(" ", n.lblIdEmp.Text, n.lblMes.Text, n.lblAnio.Text, n.tbNota.Text))
                     n.tbNota.Text = "Factura enviada"
                     n.tsbtnGuardar.PerformClick()
