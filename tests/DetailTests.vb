@@ -1,4 +1,5 @@
 ''' <summary>Jobs of a company's detail: months and fees, payments, notes, contact and statement.</summary>
+<Collection("Program")>
 Public Class DetailTests
 
     <Fact>

@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.IO.Compression
 
 ''' <summary>The trial balance and chart of accounts exports, started from a company's context menu.</summary>
+<Collection("Program")>
 Public Class ExportTests
     Implements IDisposable
     Private ReadOnly folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "cobrosgo-" & Guid.NewGuid().ToString("N"))).FullName

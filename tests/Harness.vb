@@ -4,7 +4,22 @@ Imports System.Threading
 Imports FirebirdSql.Data.FirebirdClient
 Imports MySql.Data.MySqlClient
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+''' <summary>Every test class joins this collection: they run one at a time against one program.</summary>
+<CollectionDefinition("Program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of ProgramClose)
+End Class
+
+''' <summary>Closes the main window after the last test, on the program's thread, so that it ends.</summary>
+Public Class ProgramClose
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If uiThread Is Nothing Then Return
+        Run(Sub() Forms.Form1.Close())
+        uiThread.Join()
+    End Sub
+End Class
 
 ''' <summary>
 ''' Starts the program once through its own entry point on one UI thread, runs each test's steps on
@@ -20,6 +35,7 @@ Public Module Harness
     Private ReadOnly ready As New ManualResetEvent(False)
     Private ReadOnly seen As New HashSet(Of Form)
     Private marshal As Control
+    Friend uiThread As Thread
 
     Friend ReadOnly Property Forms As CobrosGo.My.MyProject.MyForms
         Get
@@ -29,9 +45,9 @@ Public Module Harness
 
     Public Sub Run(steps As Action)
         If marshal Is Nothing Then
-            Dim ui As New Thread(AddressOf StartProgram) With {.IsBackground = True}
-            ui.SetApartmentState(ApartmentState.STA)
-            ui.Start()
+            uiThread = New Thread(AddressOf StartProgram) With {.IsBackground = True}
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.Start()
             ready.WaitOne()
         End If
         Messages.Clear()

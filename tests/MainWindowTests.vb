@@ -1,4 +1,5 @@
 ''' <summary>Jobs of the main window: the company list, search, accountants, IPs and users.</summary>
+<Collection("Program")>
 Public Class MainWindowTests
 
     <Fact>
