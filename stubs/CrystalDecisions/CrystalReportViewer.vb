@@ -1,8 +1,8 @@
+' Stand-in for Crystal Reports' viewer: a read-only text box that lists, table by table, the rows
+' of the report's data set, one line a row, so the report can be read on screen.
 Imports System.Windows.Forms
 Imports CrystalDecisions.CrystalReports.Engine
 
-' Stand-in for Crystal Reports' viewer: a read-only text box that lists, table by table, the rows
-' of the report's data set, one line a row, so the report can be read on screen.
 Namespace Windows.Forms
     Public Enum ToolPanelViewType
         None
