@@ -6,8 +6,6 @@ Imports CrystalDecisions.CrystalReports.Engine
 Namespace Windows.Forms
     Public Enum ToolPanelViewType
         None
-        GroupTree
-        ParameterPanel
     End Enum
 
     Public Class CrystalReportViewer
