@@ -131,10 +131,13 @@ Public Class scrDetalle
                     YaPago = True
                     If YaPago Then
                         row.Cells(3).Value = "Pagado"
-                        ' Both reads share one Try, so a failure on cantidad also leaves nota
-                        ' unread.
+                        ' Each read has its own Try, so a NULL cantidad or nota leaves only its
+                        ' own cell empty.
                         Try
                             row.Cells(5).Value = reade.GetString("cantidad")
+                        Catch ex As Exception
+                        End Try
+                        Try
                             row.Cells(6).Value = reade.GetString("nota")
                         Catch ex As Exception
                         End Try

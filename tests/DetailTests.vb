@@ -114,7 +114,7 @@ Public Class DetailTests
 
     <Fact>
     Public Sub Double_clicking_a_month_opens_its_note_which_is_saved_and_shown()
-        Sql("insert into cobros (id_empresa, mes, anio, cantidad, nota) values (1, 'Enero', 2018, 50, 'Llamar')")
+        Sql("insert into cobros (id_empresa, mes, anio, nota) values (1, 'Enero', 2018, 'Llamar')")
         Run(Sub()
                 Dim d = OpenDetail("ALFA")
                 Try
