@@ -1162,7 +1162,7 @@ Public Class Form1
         scrSeleccionaAnio.lblBase.Text = idb
         scrSeleccionaAnio.lbltipo.Text = "balanza"
         scrSeleccionaAnio.Text = "Balanza"
-        ruta = "C:/Microsip datos/" & idb & ".fdb"
+        ruta = "C:/Microsip datos/" & idb & ".FDB"
         crearprocedure()
         scrSeleccionaAnio.Show()
     End Sub
@@ -1303,7 +1303,7 @@ end
         scrSeleccionaAnio.Width = 262
         scrSeleccionaAnio.Height = 182
         scrSeleccionaAnio.btnAceptar.Location = New Point(72, 75)
-        ruta = "C:/Microsip datos/" & idb & ".fdb"
+        ruta = "C:/Microsip datos/" & idb & ".FDB"
         crearprocedure()
         scrSeleccionaAnio.Show()
 

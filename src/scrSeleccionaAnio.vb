@@ -50,12 +50,14 @@ Public Class scrSeleccionaAnio
             ' Called once before the loop, while mes is still "01". The dialog therefore suggests
             ' the January name, and only its folder is reused for all twelve months.
             getPath()
+            If txtDir = "" Then Exit Sub
             If cbTipoen.Text = "N" Then
                 tipobal = "BN"
             Else
                 tipobal = "BC"
             End If
             Dim i As Integer
+            Dim fallo As Boolean = False
             For i = 1 To 12
                 Try
                     Cursor = Cursors.WaitCursor
@@ -65,9 +67,10 @@ Public Class scrSeleccionaAnio
                         mes = "01"
                     End If
                     If i = 2 Then
-                        ' Only 2016, 2020 and 2024 get February 29. Every other year ends February
+                        ' Leap years end February on the 29th. A year that is not a number ends it
                         ' on the 28th.
-                        If cbAnio.Text = "2016" Or cbAnio.Text = "2020" Or cbAnio.Text = "2024" Then
+                        Dim anioFebrero As Integer
+                        If Integer.TryParse(cbAnio.Text, anioFebrero) AndAlso anioFebrero >= 1 AndAlso anioFebrero <= 9999 AndAlso DateTime.IsLeapYear(anioFebrero) Then
                             fechainicio = cbAnio.Text + "-02-01"
                             fechafinal = cbAnio.Text + "-02-29"
                             mes = "02"
@@ -127,8 +130,7 @@ Public Class scrSeleccionaAnio
                         fechafinal = cbAnio.Text + "-12-31"
                         mes = "12"
                     End If
-                    ' Cleared every month. If the query below fails, that month's file is still
-                    ' written, holding only the header and closing tag.
+                    ' Cleared every month. If the query below fails, that month gets no file.
                     dgvSum.Rows.Clear()
                     Try
                         conexion_Globalfb()
@@ -146,15 +148,15 @@ Public Class scrSeleccionaAnio
                     Catch ex As Exception
                         MessageBox.Show(ex.Message, "Punto de Venta (C) 2018",
                                         MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        _conexionfb.Close()
+                        fallo = True
+                        Continue For
                     End Try
                     _conexionfb.Close()
                     'Inicio de la creacion del archivo xml
                     Dim contcuentas As Integer = 0
-                    ruta = txtDir
-                    ' Strips the last 24 characters of the chosen path to reach its folder. This
-                    ' assumes the suggested name was kept, e.g. a 12-character tax ID + 4 year + 2
-                    ' month + 2 BN/BC + 4 ".xml" = 24.
-                    ruta = ruta.Substring(0, ruta.Length - 24)
+                    ' The folder of the chosen file, whatever its name.
+                    ruta = Path.GetDirectoryName(txtDir) + "\"
                     ' Each month gets its own folder named tax ID + year + month + BN/BC. comprime
                     ' later turns it into a zip of the same name.
                     If Not Directory.Exists(ruta + rfc + anio + mes + tipobal) Then '1) Si no existe el directorio con la información
@@ -211,13 +213,14 @@ Public Class scrSeleccionaAnio
                     comprime(ruta + rfc + anio + mes + tipobal)
                 Catch ex As Exception
                     MsgBox(ex.Message)
+                    fallo = True
                 Finally
                     ' Restored after each month. The next iteration sets the wait cursor again.
                     Cursor = oldCursor
                 End Try
                 'fin de la creacion del archivo xml
             Next
-            MessageBox.Show("Archivos xml Exportados Corretamente.", "Contago Contabilidad (c) 2017", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If Not fallo Then MessageBox.Show("Archivos xml Exportados Corretamente.", "Contago Contabilidad (c) 2017", MessageBoxButtons.OK, MessageBoxIcon.Information)
             var_globales.ruta = "C:/Microsip datos/System/CONFIG.FDB"
         End If
 
@@ -296,13 +299,14 @@ Public Class scrSeleccionaAnio
                 End If
             Next
             getPath()
+            If txtDir = "" Then Exit Sub
             ' The catalog is written straight to the chosen path, with no folder and no zip. Its
             ' Mes is always "01".
             Dim archivoVentas As FileStream = File.Create(txtDir)
             Dim textoVentas As Byte() = New System.Text.UTF8Encoding(True).GetBytes("<catalogocuentas:Catalogo xmlns:catalogocuentas=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/CatalogoCuentas" & Chr(34) & " xmlns:xsi= " & Chr(34) & "http://www.w3.org/2001/XMLSchema-instance" & Chr(34) & " xsi:schemaLocation=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/CatalogoCuentas http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/CatalogoCuentas/CatalogoCuentas_1_3.xsd" & Chr(34) & " Version=" & Chr(34) & "1.3" & Chr(34) & " RFC=" & Chr(34) & rfc & Chr(34) & " Mes=" & Chr(34) & mes & Chr(34) & " Anio=" & Chr(34) & anio & Chr(34) & ">")
             archivoVentas.Write(textoVentas, 0, textoVentas.Length)
             For Each row As DataGridViewRow In DataGridView1.Rows
-                Dim VentasClientes As Byte() = New System.Text.UTF8Encoding(True).GetBytes("<catalogocuentas:Ctas CodAgrup=" & Chr(34) & row.Cells(2).Value.ToString & Chr(34) & " NumCta=" & Chr(34) & row.Cells(0).Value.ToString & Chr(34) & " Desc=" & Chr(34) & row.Cells(1).Value.ToString & Chr(34) & " Nivel=" & Chr(34) & row.Cells(3).Value.ToString & Chr(34) & " Natur=" & Chr(34) & row.Cells(4).Value.ToString & Chr(34) & "/>")
+                Dim VentasClientes As Byte() = New System.Text.UTF8Encoding(True).GetBytes("<catalogocuentas:Ctas CodAgrup=" & Chr(34) & row.Cells(2).Value.ToString & Chr(34) & " NumCta=" & Chr(34) & row.Cells(0).Value.ToString & Chr(34) & " Desc=" & Chr(34) & System.Security.SecurityElement.Escape(row.Cells(1).Value.ToString) & Chr(34) & " Nivel=" & Chr(34) & row.Cells(3).Value.ToString & Chr(34) & " Natur=" & Chr(34) & row.Cells(4).Value.ToString & Chr(34) & "/>")
                 archivoVentas.Write(VentasClientes, 0, VentasClientes.Length)
             Next
             Dim textofArchivoventas As Byte() = New System.Text.UTF8Encoding(True).GetBytes("</catalogocuentas:Catalogo>")
@@ -319,8 +323,7 @@ Public Class scrSeleccionaAnio
             .Title = "Guardar como"
             If lbltipo.Text = "balanza" Then
                 If cbTipoen.Text = "C" Then
-                    ' The suggested name is tax ID + year + month + BC, BN or CT. The balance
-                    ' export depends on this name to find its folder.
+                    ' The suggested name is tax ID + year + month + BC, BN or CT.
                     .FileName = rfc + anio + mes + "BC"
                 Else
                     .FileName = rfc + anio + mes + "BN"
@@ -328,17 +331,17 @@ Public Class scrSeleccionaAnio
             Else
                 .FileName = rfc + anio + mes + "CT"
             End If
-            .ShowDialog()
+            ' A cancelled dialog leaves txtDir empty, and the export stops.
+            If .ShowDialog() = DialogResult.OK Then txtDir = .FileName Else txtDir = ""
         End With
-        txtDir = guardar_archivo.FileName
     End Sub
 
     ''' <summary>
     ''' Zips the folder into ruta_final + ".zip" without a base directory entry, then deletes the
-    ''' folder. If the zip already exists, CreateFromDirectory throws, the month's Catch reports it,
-    ''' and the folder is kept.
+    ''' folder. A zip of the same name is replaced, as File.Create replaces the XML.
     ''' </summary>
     Sub comprime(ruta_final As String)
+        If File.Exists(ruta_final + ".zip") Then File.Delete(ruta_final + ".zip")
         System.IO.Compression.ZipFile.CreateFromDirectory(ruta_final, ruta_final + ".zip",
                                                       System.IO.Compression.CompressionLevel.Optimal,
                                                       False)

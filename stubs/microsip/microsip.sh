@@ -14,7 +14,6 @@ sed -i '/^# cobrosgo-begin/,/^# cobrosgo-end/d' "$CONF"
   echo "C:/Microsip datos/System/CONFIG.FDB = $DATA/CONFIG.FDB"
   for b in ALFA BETA; do
     echo "C:/Microsip datos/$b.FDB = $DATA/$b.FDB"
-    echo "C:/Microsip datos/$b.fdb = $DATA/$b.FDB"
   done
   echo "# cobrosgo-end"
 } >> "$CONF"
