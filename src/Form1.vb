@@ -503,6 +503,10 @@ Public Class Form1
             For Each rows As DataGridViewRow In dgvConfigEmpresa.Rows
 
                 'AQUI HACEMOS UNA ITERACION EN EL DGV Y LOS DATOS LOS GUARDAMOS EN LA DB
+                ' Each row starts from 0, so a lookup with no match never keeps the previous row's id.
+                id_ip = 0
+                id_contador = 0
+                id_empresa = 0
                 Try
                     Conexion_Global()
                     _conexion.Open()

@@ -62,6 +62,14 @@ Public Class scrAgregaEmp
 
     Private Sub btnAgre_Click(sender As Object, e As EventArgs) Handles btnAgre.Click
 
+        ' The id is looked up again for the name in the box, so an empty box or a name not in the
+        ' list leaves "0" and nothing is stored.
+        lblEmp.Text = "0"
+        cbEmp_SelectedIndexChanged(sender, e)
+        If lblEmp.Text = "0" Then
+            MessageBox.Show("Seleccione una empresa de la lista", "CobroGO (C) 2018", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         Try
             conexion_Global()
 

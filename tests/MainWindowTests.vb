@@ -86,15 +86,17 @@ Public Class MainWindowTests
                 f.cbContador.Text = "Ana Torres"
                 f.cbIP.Text = "10.1.1.20"
                 f.btnAgregar.PerformClick()
+                f.cbEmpresa.Text = "GAMMA"
+                f.btnAgregar.PerformClick()
                 f.btnGuardar.PerformClick()
                 Try
-                    Assert.Equal("1 1", Sql("select concat(id_contador, ' ', id_ip) from empresa_contador where id_empresa = 1"))
+                    Assert.Equal("1 1", Sql("select group_concat(concat(id_contador, ' ', id_ip)) from empresa_contador where id_empresa = 1"))
                     Assert.Equal({"ALFA", "BETA"}, Column(f.dgvEmpresas, 1))
                     Assert.Equal("Ana Torres", f.dgvEmpresas.Rows(0).Cells(2).Value)
                     Assert.DoesNotContain("ALFA", f.cbEmpresa.Items.Cast(Of String))
                     Assert.Equal(0, f.dgvConfigEmpresa.Rows.Count)
                 Finally
-                    Sql("delete from empresa_contador where id_empresa = 1")
+                    Sql("delete from empresa_contador where id_empresa in (0, 1)")
                     f.cbEmpresa.Items.Add("ALFA")
                 End Try
             End Sub)
@@ -164,10 +166,14 @@ Public Class MainWindowTests
                 Forms.Form1.AsignarEmpresaToolStripMenuItem.PerformClick()
                 Dim asigna = Forms.scrAgregaEmp
                 Assert.Equal("ana", asigna.lblUs.Text)
-                asigna.cbEmp.SelectedItem = "Beta Servicios"
                 asigna.btnAgre.PerformClick()
-                Assert.Equal({"Empresa asignada con exito"}, Messages)
-                Assert.Equal("ana", Sql("select usuario from empresa_user where id_empresa = 2"))
+                asigna.cbEmp.SelectedItem = "Beta Servicios"
+                asigna.cbEmp.Text = "Gamma"
+                asigna.btnAgre.PerformClick()
+                asigna.cbEmp.Text = "Beta Servicios"
+                asigna.btnAgre.PerformClick()
+                Assert.Equal({"Seleccione una empresa de la lista", "Seleccione una empresa de la lista", "Empresa asignada con exito"}, Messages)
+                Assert.Equal("2 ana", Sql("select group_concat(concat(id_empresa, ' ', usuario)) from empresa_user"))
             End Sub)
     End Sub
 End Class
