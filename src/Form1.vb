@@ -915,6 +915,7 @@ Public Class Form1
                 reader = cmd.ExecuteReader
             Catch ex As MySqlException
                 MessageBox.Show(ex.Message, "CobrosGo (C) 2018", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             Finally
                 cerrar()
             End Try

@@ -19,8 +19,7 @@ Public Class scrAltacontador
             conexion_Global()
             _conexion.Open()
 
-            ' Any returned row counts as a duplicate. If this query fails, existe stays False
-            ' and the insert is still attempted.
+            ' Any returned row counts as a duplicate. If this query fails, nothing is stored.
             Dim cmd = New MySqlCommand("select * from contador where nombre = @nombre", _conexion)
             cmd.Parameters.AddWithValue("@nombre", tbContador.Text)
 
@@ -30,6 +29,7 @@ Public Class scrAltacontador
             End While
         Catch ex As MySqlException
             MessageBox.Show(ex.Message, "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         Finally
             cerrar()
         End Try
@@ -51,6 +51,7 @@ Public Class scrAltacontador
             Dim datos = cmd.ExecuteReader
         Catch ex As MySqlException
             MessageBox.Show(ex.Message, "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         Finally
             cerrar()
         End Try

@@ -246,7 +246,7 @@ Public Class scrDetalle
                 Conexion_Global()
                 _conexion.Open()
                 ' The duplicate check above uses the grid state, not the database. The grid is
-                ' marked Pagado after the insert attempt.
+                ' marked Pagado only after the insert succeeds.
                 Dim comando = New MySqlCommand("insert into cobros(id_empresa, mes, anio) values (@id_empresa, @mes, @anio)", _conexion)
                 comando.Parameters.AddWithValue("@id_empresa", lblid.Text)
                 comando.Parameters.AddWithValue("@mes", elMes)
@@ -254,6 +254,7 @@ Public Class scrDetalle
                 Dim reader = comando.ExecuteReader
             Catch ex As MySqlException
                 MessageBox.Show(ex.Message, "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             Finally
                 cerrar()
             End Try
@@ -279,6 +280,7 @@ Public Class scrDetalle
                 Dim reader = comando.ExecuteReader
             Catch ex As MySqlException
                 MessageBox.Show(ex.Message, "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
             Finally
                 cerrar()
             End Try

@@ -19,6 +19,7 @@ Public Class scrNota
             registro = comando.ExecuteReader()
         Catch ex As MySqlException
             MessageBox.Show(ex.Message, "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         Finally
             cerrar()
         End Try

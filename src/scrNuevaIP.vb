@@ -26,12 +26,12 @@ Public Class scrNuevaIP
             End While
         Catch ex As MySqlException
             MessageBox.Show(ex.Message, "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         Finally
             cerrar()
         End Try
         _conexion.Close()
 
-        ' If the lookup raised a MySqlException, SiEsta stays False and the insert is still tried.
         If SiEsta Then
             MessageBox.Show("No se puede registrar dos veces la misma ip", "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -45,6 +45,7 @@ Public Class scrNuevaIP
             registro = comando.ExecuteReader()
         Catch ex As MySqlException
             MessageBox.Show(ex.Message, "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         Finally
             cerrar()
         End Try
