@@ -15,6 +15,9 @@ Public Class scrSeleccionaAnio
     ''' nothing.
     ''' </summary>
     Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnAceptar.Click
+        ' The shared path may have moved to another database while this window stayed open (the
+        ' balance sets it back to CONFIG.FDB when it ends), so each export points it at this company.
+        var_globales.ruta = "C:/Microsip datos/" & lblBase.Text & ".FDB"
         DataGridView1.Enabled = True
         DataGridView1.Rows.Clear()
         If lbltipo.Text = "balanza" Then
@@ -38,8 +41,11 @@ Public Class scrSeleccionaAnio
                     rfc = rfc.Replace(" ", "")
                 Loop
                 REaderrfc.Close()
-            Catch ex As MySqlException
+            Catch ex As Exception
+                ' A Firebird error stops the export before anything is written.
                 MessageBox.Show(ex.Message, "ContaGo (C) 2017", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                _conexionfb.Close()
+                Exit Sub
             Finally
                 cerrar()
             End Try
@@ -245,8 +251,11 @@ Public Class scrSeleccionaAnio
                     rfc = rfc.Replace(" ", "")
                 Loop
                 REaderrfc.Close()
-            Catch ex As MySqlException
+            Catch ex As Exception
+                ' A Firebird error stops the export before anything is written.
                 MessageBox.Show(ex.Message, "ContaGo (C) 2017", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                _conexionfb.Close()
+                Exit Sub
             Finally
                 cerrar()
             End Try
@@ -273,8 +282,11 @@ Public Class scrSeleccionaAnio
                     DataGridView1.Rows.Add(dReader.GetString(2), dReader.GetString(5), dReader.GetString(9), nivel, dReader.GetString(7))
                 Loop
                 dReader.Close()
-            Catch ex As MySqlException
+            Catch ex As Exception
+                ' A Firebird error stops the export before anything is written.
                 MessageBox.Show(ex.Message, "ContaGo (C) 2017", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                _conexionfb.Close()
+                Exit Sub
             Finally
                 cerrar()
             End Try

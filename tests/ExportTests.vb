@@ -7,15 +7,17 @@ Public Class ExportTests
     Implements IDisposable
     Private ReadOnly folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "cobrosgo-" & Guid.NewGuid().ToString("N"))).FullName
 
-    Private Function Export(menu As Func(Of CobrosGo.Form1, ToolStripMenuItem), year As String, sendType As String, Optional cancel As Boolean = False) As List(Of String)
+    Private Function Export(menu As Func(Of CobrosGo.Form1, ToolStripMenuItem), year As String, sendType As String, Optional cancel As Boolean = False, Optional times As Integer = 1) As List(Of String)
         Run(Sub()
                 SelectRow(Forms.Form1.dgvEmpresas, 1, "ALFA")
                 menu(Forms.Form1).PerformClick()
                 Dim dialog = Forms.scrSeleccionaAnio
                 dialog.cbAnio.Text = year
                 dialog.cbTipoen.Text = sendType
-                If Not cancel Then Answers.Enqueue(folder)
-                dialog.btnAceptar.PerformClick()
+                For i = 1 To times
+                    If Not cancel Then Answers.Enqueue(folder)
+                    dialog.btnAceptar.PerformClick()
+                Next
                 dialog.Close()
                 Answers.Clear()
             End Sub)
@@ -42,7 +44,7 @@ Public Class ExportTests
         Assert.DoesNotContain("201-000", xml)
         Try
             Firebird("ALFA", "update datos_empresa set rfc = 'AAAA010101AAA'")
-            Assert.Equal({"Archivos xml Exportados Corretamente."}, Export(Function(f) f.BalanzaToolStripMenuItem, "2018", "N"))
+            Assert.Equal({"Archivos xml Exportados Corretamente.", "Archivos xml Exportados Corretamente."}, Export(Function(f) f.BalanzaToolStripMenuItem, "2018", "N", times:=2))
             Assert.Equal(12, Directory.GetFiles(folder, "AAAA010101AAA2018??BN.zip").Length)
         Finally
             Firebird("ALFA", "update datos_empresa set rfc = 'AAA010101AAA'")
