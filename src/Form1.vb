@@ -714,7 +714,7 @@ Public Class Form1
     Private Sub dgvEmpresas_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvEmpresas.CellDoubleClick
         scrDetalle.dgvRegistro.Rows.Clear()
         'obtenemos la fila
-        Dim fila As Integer = dgvEmpresas.CurrentRow.Index.ToString
+        Dim fila As Integer = dgvEmpresas.CurrentRow.Index
         'aqui debemos conformar la ruta del fdb y cargarlo al fbCommand
         ruta = "C:/Microsip datos/" & dgvEmpresas.Rows(fila).Cells(1).Value.ToString & ".FDB"
         MsgBox(ruta)
@@ -903,7 +903,7 @@ Public Class Form1
 
         Dim cmd As MySqlCommand
         Dim reader As MySqlDataReader
-        Dim fil As Integer = dgvListUsuarios.CurrentRow.Index.ToString
+        Dim fil As Integer = dgvListUsuarios.CurrentRow.Index
         Dim nom As String = dgvListUsuarios.Rows(fil).Cells(1).Value.ToString
         Dim id_u As String = dgvListUsuarios.Rows(fil).Cells(0).Value.ToString
         If MessageBox.Show("Desea eliminar el usuario " & nom & "? ", "CobrosGo (C) 2018", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
@@ -947,7 +947,7 @@ Public Class Form1
     Public Sub AsignarEmpresaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AsignarEmpresaToolStripMenuItem.Click
 
         'PRIMERO OBTENEMOS EL IDENTEFICADOR DEL USUARIO.
-        Dim fila As Integer = dgvListUsuarios.CurrentRow.Index.ToString
+        Dim fila As Integer = dgvListUsuarios.CurrentRow.Index
         Dim idu As String = dgvListUsuarios.Rows(fila).Cells(0).Value.ToString
         Dim cmd As MySqlCommand
         Dim reader As MySqlDataReader
@@ -1161,7 +1161,7 @@ Public Class Form1
     Private Sub BalanzaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BalanzaToolStripMenuItem.Click
 
         'PRIMERO OBTENEMOS EL IDENTEFICADOR DE LA EMPRESA QUE NOS INTERESA SELECCIONAR
-        Dim fila As Integer = dgvEmpresas.CurrentRow.Index.ToString
+        Dim fila As Integer = dgvEmpresas.CurrentRow.Index
         Dim idb As String = dgvEmpresas.Rows(fila).Cells(1).Value.ToString
         'AQUI SE LE PASARA EL VALOR A LABEL QUE SE ENCUANTRA EOCULTO EN EL DESISNER
         scrSeleccionaAnio.lblBase.Text = idb
@@ -1297,7 +1297,7 @@ end
 
 
         'PRIMERO OBTENEMOS EL IDENTEFICADOR DE LA EMPRESA QUE NOS INTERESA SELECCIONAR
-        Dim fila As Integer = dgvEmpresas.CurrentRow.Index.ToString
+        Dim fila As Integer = dgvEmpresas.CurrentRow.Index
         Dim idb As String = dgvEmpresas.Rows(fila).Cells(1).Value.ToString
         'AQUI SE LE PASARA EL VALOR A LABEL QUE SE ENCUANTRA EOCULTO EN EL DESISNER
         scrSeleccionaAnio.lblBase.Text = idb

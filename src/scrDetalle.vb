@@ -238,7 +238,7 @@ Public Class scrDetalle
 
     Private Sub PagarToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PagarToolStripMenuItem.Click
         ' The current row's index is used for every cell read and for the status update below.
-        Dim miGrilla As Integer = dgvRegistro.CurrentRow.Index.ToString
+        Dim miGrilla As Integer = dgvRegistro.CurrentRow.Index
         If dgvRegistro.Rows(miGrilla).Cells(3).Value.ToString = "No pagado" Then
             Dim elMes As String = dgvRegistro.Rows(miGrilla).Cells(1).Value.ToString
             Dim elAno As String = dgvRegistro.Rows(miGrilla).Cells(0).Value.ToString
@@ -266,7 +266,7 @@ Public Class scrDetalle
     End Sub
 
     Private Sub CancelarPagoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CancelarPagoToolStripMenuItem.Click
-        Dim miGrilla As Integer = dgvRegistro.CurrentRow.Index.ToString
+        Dim miGrilla As Integer = dgvRegistro.CurrentRow.Index
         If dgvRegistro.Rows(miGrilla).Cells(3).Value.ToString = "Pagado" Then
             Try
                 Conexion_Global()

@@ -4,7 +4,7 @@ Public Class scrNota
     Private Sub tsbtnGuardar_Click(sender As Object, e As EventArgs) Handles tsbtnGuardar.Click
         ' The row index is taken before the update so the note is written back to the row selected
         ' when saving.
-        Dim iRow As Integer = CInt(scrDetalle.dgvRegistro.CurrentRow.Index.ToString)
+        Dim iRow As Integer = scrDetalle.dgvRegistro.CurrentRow.Index
         Dim comando As MySqlCommand
         Dim registro As MySqlDataReader
         Try

@@ -269,7 +269,7 @@ Public Class scrSeleccionaAnio
                     ' Level 1 when the SAT code (column 10) has exactly 3 characters, otherwise
                     ' level 2. The count is taken before the 7-character codes are shortened
                     ' below.
-                    txtcadena = Convert.ToString(dReader.GetString(9)) 'Se Obtiene la cadena que se desea contar
+                    txtcadena = dReader.GetString(9) 'Se Obtiene la cadena que se desea contar
                     For Each c As Char In txtcadena
                         contador += 1
                     Next
