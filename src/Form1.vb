@@ -711,7 +711,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub dgvEmpresas_CellContentDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvEmpresas.CellDoubleClick
+    Private Sub dgvEmpresas_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvEmpresas.CellDoubleClick
         scrDetalle.dgvRegistro.Rows.Clear()
         'obtenemos la fila
         Dim fila As Integer = dgvEmpresas.CurrentRow.Index

@@ -238,10 +238,10 @@ Public Class scrDetalle
 
     Private Sub PagarToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles PagarToolStripMenuItem.Click
         ' The current row's index is used for every cell read and for the status update below.
-        Dim miGrilla As Integer = dgvRegistro.CurrentRow.Index
-        If dgvRegistro.Rows(miGrilla).Cells(3).Value.ToString = "No pagado" Then
-            Dim elMes As String = dgvRegistro.Rows(miGrilla).Cells(1).Value.ToString
-            Dim elAno As String = dgvRegistro.Rows(miGrilla).Cells(0).Value.ToString
+        Dim fila As Integer = dgvRegistro.CurrentRow.Index
+        If dgvRegistro.Rows(fila).Cells(3).Value.ToString = "No pagado" Then
+            Dim elMes As String = dgvRegistro.Rows(fila).Cells(1).Value.ToString
+            Dim elAno As String = dgvRegistro.Rows(fila).Cells(0).Value.ToString
             Try
                 Conexion_Global()
                 _conexion.Open()
@@ -259,15 +259,15 @@ Public Class scrDetalle
                 cerrar()
             End Try
             _conexion.Close()
-            dgvRegistro.Rows(miGrilla).Cells(3).Value = "Pagado"
+            dgvRegistro.Rows(fila).Cells(3).Value = "Pagado"
         Else
             MessageBox.Show("El mes ya fue pagado con anterioridad", "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
     End Sub
 
     Private Sub CancelarPagoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CancelarPagoToolStripMenuItem.Click
-        Dim miGrilla As Integer = dgvRegistro.CurrentRow.Index
-        If dgvRegistro.Rows(miGrilla).Cells(3).Value.ToString = "Pagado" Then
+        Dim fila As Integer = dgvRegistro.CurrentRow.Index
+        If dgvRegistro.Rows(fila).Cells(3).Value.ToString = "Pagado" Then
             Try
                 Conexion_Global()
                 _conexion.Open()
@@ -275,8 +275,8 @@ Public Class scrDetalle
                 ' new row, so one month can hold several rows.
                 Dim comando = New MySqlCommand("update cobros set estado = 'Cancelado' where id_empresa = @id_empresa and mes = @mes and anio = @anio", _conexion)
                 comando.Parameters.AddWithValue("@id_empresa", lblid.Text)
-                comando.Parameters.AddWithValue("@mes", dgvRegistro.Rows(miGrilla).Cells(1).Value.ToString)
-                comando.Parameters.AddWithValue("@anio", dgvRegistro.Rows(miGrilla).Cells(0).Value.ToString)
+                comando.Parameters.AddWithValue("@mes", dgvRegistro.Rows(fila).Cells(1).Value.ToString)
+                comando.Parameters.AddWithValue("@anio", dgvRegistro.Rows(fila).Cells(0).Value.ToString)
                 Dim reader = comando.ExecuteReader
             Catch ex As MySqlException
                 MessageBox.Show(ex.Message, "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -285,7 +285,7 @@ Public Class scrDetalle
                 cerrar()
             End Try
             _conexion.Close()
-            dgvRegistro.Rows(miGrilla).Cells(3).Value = "No pagado"
+            dgvRegistro.Rows(fila).Cells(3).Value = "No pagado"
         Else
             MessageBox.Show("No se puede cancelar si no se a pagado", "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If

@@ -23,7 +23,7 @@ Partial Class scrNuevaIP
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.btnGuardar = New System.Windows.Forms.Button()
-        Me.tbContador = New System.Windows.Forms.TextBox()
+        Me.tbIP = New System.Windows.Forms.TextBox()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.SuspendLayout()
         '
@@ -36,13 +36,13 @@ Partial Class scrNuevaIP
         Me.btnGuardar.Text = "Guardar"
         Me.btnGuardar.UseVisualStyleBackColor = True
         '
-        'tbContador
+        'tbIP
         '
-        Me.tbContador.Font = New System.Drawing.Font("Microsoft Sans Serif", 13.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.tbContador.Location = New System.Drawing.Point(12, 90)
-        Me.tbContador.Name = "tbContador"
-        Me.tbContador.Size = New System.Drawing.Size(260, 27)
-        Me.tbContador.TabIndex = 4
+        Me.tbIP.Font = New System.Drawing.Font("Microsoft Sans Serif", 13.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.tbIP.Location = New System.Drawing.Point(12, 90)
+        Me.tbIP.Name = "tbIP"
+        Me.tbIP.Size = New System.Drawing.Size(260, 27)
+        Me.tbIP.TabIndex = 4
         '
         'Label1
         '
@@ -60,7 +60,7 @@ Partial Class scrNuevaIP
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(284, 211)
         Me.Controls.Add(Me.btnGuardar)
-        Me.Controls.Add(Me.tbContador)
+        Me.Controls.Add(Me.tbIP)
         Me.Controls.Add(Me.Label1)
         Me.Name = "scrNuevaIP"
         Me.Text = "scrNuevaIP"
@@ -69,6 +69,6 @@ Partial Class scrNuevaIP
 
     End Sub
     Friend WithEvents btnGuardar As Button
-    Friend WithEvents tbContador As TextBox
+    Friend WithEvents tbIP As TextBox
     Friend WithEvents Label1 As Label
 End Class

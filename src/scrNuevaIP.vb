@@ -4,7 +4,7 @@ Public Class scrNuevaIP
     Private Sub btnGuardar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
         Dim SiEsta As Boolean = False
         ' Only an empty field is refused; any other text goes to the duplicate check as typed.
-        If tbContador.Text = "" Then
+        If tbIP.Text = "" Then
             MessageBox.Show("El campo ip no puede permanecer vacio", "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
@@ -16,7 +16,7 @@ Public Class scrNuevaIP
             _conexion.Open()
 
             comando = New MySqlCommand("select * from ip where ip = @ip", _conexion)
-            comando.Parameters.AddWithValue("@ip", tbContador.Text)
+            comando.Parameters.AddWithValue("@ip", tbIP.Text)
             registro = comando.ExecuteReader()
 
             ' Any returned row marks the address as already registered; its columns are not read.
@@ -41,7 +41,7 @@ Public Class scrNuevaIP
             Conexion_Global()
             _conexion.Open()
             comando = New MySqlCommand("insert into ip(ip) values (@ip)", _conexion)
-            comando.Parameters.AddWithValue("@ip", tbContador.Text)
+            comando.Parameters.AddWithValue("@ip", tbIP.Text)
             registro = comando.ExecuteReader()
         Catch ex As MySqlException
             MessageBox.Show(ex.Message, "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -72,6 +72,6 @@ Public Class scrNuevaIP
 
         MessageBox.Show("Contador dado de alta correctamente", "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Information)
         ' Clearing the field lets another address be entered without reopening the form.
-        tbContador.Text = ""
+        tbIP.Text = ""
     End Sub
 End Class

@@ -6,7 +6,7 @@ Public Class scrSeleccionaAnio
     Dim rfc As String
     Dim txtDir As String
     Dim colum1 As String = "", colum2 As String = "", colum3 As String = "", colum4 As String = "", colum5 As String = ""
-    Dim arch, archivo, ruta As String
+    Dim rutaDestino As String
     Dim fs As FileStream
     Dim carpeta As String
     ''' <summary>
@@ -162,15 +162,15 @@ Public Class scrSeleccionaAnio
                     'Inicio de la creacion del archivo xml
                     Dim contcuentas As Integer = 0
                     ' The folder of the chosen file, whatever its name.
-                    ruta = Path.GetDirectoryName(txtDir) + "\"
+                    rutaDestino = Path.GetDirectoryName(txtDir) + "\"
                     ' Each month gets its own folder named tax ID + year + month + BN/BC. comprime
                     ' later turns it into a zip of the same name.
-                    If Not Directory.Exists(ruta + rfc + anio + mes + tipobal) Then '1) Si no existe el directorio con la información
-                        Directory.CreateDirectory(ruta + rfc + anio + mes + tipobal) '2) Se crea el directorio y subdirectorio
+                    If Not Directory.Exists(rutaDestino + rfc + anio + mes + tipobal) Then '1) Si no existe el directorio con la información
+                        Directory.CreateDirectory(rutaDestino + rfc + anio + mes + tipobal) '2) Se crea el directorio y subdirectorio
                     End If
-                    carpeta = ruta + rfc + anio + mes + tipobal '3) Para el manejo de los archivos
+                    carpeta = rutaDestino + rfc + anio + mes + tipobal '3) Para el manejo de los archivos
                     ' File.Create overwrites an existing file of the same name.
-                    fs = File.Create(ruta + rfc + anio + mes + tipobal + "\" + rfc + anio + mes + tipobal + ".xml")
+                    fs = File.Create(rutaDestino + rfc + anio + mes + tipobal + "\" + rfc + anio + mes + tipobal + ".xml")
                     If cbTipoen.Text = "C" Then
                         ' Complementary sends also carry FechaModBal, the first day of the month.
                         Dim texto As Byte() = New System.Text.UTF8Encoding(True).GetBytes("<BCE:Balanza xmlns:BCE=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion" & Chr(34) & " xmlns:xsi= " & Chr(34) & "http://www.w3.org/2001/XMLSchema-instance" & Chr(34) & " xsi:schemaLocation=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/BalanzaComprobacion/BalanzaComprobacion_1_3.xsd" & Chr(34) & " Version=" & Chr(34) & "1.3" & Chr(34) & " RFC=" & Chr(34) & rfc & Chr(34) & " Mes=" & Chr(34) & mes & Chr(34) & " Anio=" & Chr(34) & cbAnio.Text & Chr(34) & " TipoEnvio=" & Chr(34) & cbTipoen.Text & Chr(34) & " FechaModBal=" & Chr(34) & cbAnio.Text & "-" & mes & "-01" & Chr(34) & ">")
@@ -216,7 +216,7 @@ Public Class scrSeleccionaAnio
                     ' The stream must be closed before zipping, or the open file would block the
                     ' archive.
                     fs.Close()
-                    comprime(ruta + rfc + anio + mes + tipobal)
+                    comprime(rutaDestino + rfc + anio + mes + tipobal)
                 Catch ex As Exception
                     MsgBox(ex.Message)
                     fallo = True
@@ -314,16 +314,16 @@ Public Class scrSeleccionaAnio
             If txtDir = "" Then Exit Sub
             ' The catalog is written straight to the chosen path, with no folder and no zip. Its
             ' Mes is always "01".
-            Dim archivoVentas As FileStream = File.Create(txtDir)
-            Dim textoVentas As Byte() = New System.Text.UTF8Encoding(True).GetBytes("<catalogocuentas:Catalogo xmlns:catalogocuentas=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/CatalogoCuentas" & Chr(34) & " xmlns:xsi= " & Chr(34) & "http://www.w3.org/2001/XMLSchema-instance" & Chr(34) & " xsi:schemaLocation=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/CatalogoCuentas http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/CatalogoCuentas/CatalogoCuentas_1_3.xsd" & Chr(34) & " Version=" & Chr(34) & "1.3" & Chr(34) & " RFC=" & Chr(34) & rfc & Chr(34) & " Mes=" & Chr(34) & mes & Chr(34) & " Anio=" & Chr(34) & anio & Chr(34) & ">")
-            archivoVentas.Write(textoVentas, 0, textoVentas.Length)
+            Dim archivoCatalogo As FileStream = File.Create(txtDir)
+            Dim textoCatalogo As Byte() = New System.Text.UTF8Encoding(True).GetBytes("<catalogocuentas:Catalogo xmlns:catalogocuentas=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/CatalogoCuentas" & Chr(34) & " xmlns:xsi= " & Chr(34) & "http://www.w3.org/2001/XMLSchema-instance" & Chr(34) & " xsi:schemaLocation=" & Chr(34) & "http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/CatalogoCuentas http://www.sat.gob.mx/esquemas/ContabilidadE/1_3/CatalogoCuentas/CatalogoCuentas_1_3.xsd" & Chr(34) & " Version=" & Chr(34) & "1.3" & Chr(34) & " RFC=" & Chr(34) & rfc & Chr(34) & " Mes=" & Chr(34) & mes & Chr(34) & " Anio=" & Chr(34) & anio & Chr(34) & ">")
+            archivoCatalogo.Write(textoCatalogo, 0, textoCatalogo.Length)
             For Each row As DataGridViewRow In DataGridView1.Rows
-                Dim VentasClientes As Byte() = New System.Text.UTF8Encoding(True).GetBytes("<catalogocuentas:Ctas CodAgrup=" & Chr(34) & row.Cells(2).Value.ToString & Chr(34) & " NumCta=" & Chr(34) & row.Cells(0).Value.ToString & Chr(34) & " Desc=" & Chr(34) & System.Security.SecurityElement.Escape(row.Cells(1).Value.ToString) & Chr(34) & " Nivel=" & Chr(34) & row.Cells(3).Value.ToString & Chr(34) & " Natur=" & Chr(34) & row.Cells(4).Value.ToString & Chr(34) & "/>")
-                archivoVentas.Write(VentasClientes, 0, VentasClientes.Length)
+                Dim textoCuenta As Byte() = New System.Text.UTF8Encoding(True).GetBytes("<catalogocuentas:Ctas CodAgrup=" & Chr(34) & row.Cells(2).Value.ToString & Chr(34) & " NumCta=" & Chr(34) & row.Cells(0).Value.ToString & Chr(34) & " Desc=" & Chr(34) & System.Security.SecurityElement.Escape(row.Cells(1).Value.ToString) & Chr(34) & " Nivel=" & Chr(34) & row.Cells(3).Value.ToString & Chr(34) & " Natur=" & Chr(34) & row.Cells(4).Value.ToString & Chr(34) & "/>")
+                archivoCatalogo.Write(textoCuenta, 0, textoCuenta.Length)
             Next
-            Dim textofArchivoventas As Byte() = New System.Text.UTF8Encoding(True).GetBytes("</catalogocuentas:Catalogo>")
-            archivoVentas.Write(textofArchivoventas, 0, textofArchivoventas.Length)
-            archivoVentas.Close()
+            Dim textofArchivoCatalogo As Byte() = New System.Text.UTF8Encoding(True).GetBytes("</catalogocuentas:Catalogo>")
+            archivoCatalogo.Write(textofArchivoCatalogo, 0, textofArchivoCatalogo.Length)
+            archivoCatalogo.Close()
             MessageBox.Show("Archivo xml Exportado Corretamente.", "Contago Contabilidad (c) 2017", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 

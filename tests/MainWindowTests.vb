@@ -66,7 +66,7 @@ Public Class MainWindowTests
                 Forms.Form1.NuevaIPToolStripMenuItem.PerformClick()
                 Dim alta = Forms.scrNuevaIP
                 For Each address In {"", "10.1.1.30", "10.1.1.30"}
-                    alta.tbContador.Text = address
+                    alta.tbIP.Text = address
                     alta.btnGuardar.PerformClick()
                 Next
                 alta.Close()
