@@ -12,7 +12,7 @@ Public Class scrAgregaEmp
         Try
 
             ' The connection is rebuilt on every handler so Open works after an earlier Close.
-            conexion_Global()
+            Conexion_Global()
 
             _conexion.Open()
 
@@ -36,7 +36,7 @@ Public Class scrAgregaEmp
 
     Private Sub cbEmp_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cbEmp.SelectedIndexChanged
         Try
-            conexion_Global()
+            Conexion_Global()
 
             _conexion.Open()
 
@@ -45,10 +45,10 @@ Public Class scrAgregaEmp
             cmd_empresas.Parameters.AddWithValue("@nombre_e", cbEmp.Text)
 
 
-            Dim data_si As MySqlDataReader = cmd_empresas.ExecuteReader()
-            While data_si.Read
+            Dim data_empresa As MySqlDataReader = cmd_empresas.ExecuteReader()
+            While data_empresa.Read
                 ' If no row matches, lblEmp keeps its previous value, which is "0" at first.
-                lblEmp.Text = data_si.GetString("id_empresa")
+                lblEmp.Text = data_empresa.GetString("id_empresa")
             End While
 
         Catch ex As MySqlException
@@ -71,7 +71,7 @@ Public Class scrAgregaEmp
             Exit Sub
         End If
         Try
-            conexion_Global()
+            Conexion_Global()
 
             _conexion.Open()
 
@@ -98,9 +98,7 @@ Public Class scrAgregaEmp
     End Sub
 
     Private Sub cbEmp_KeyDown(sender As Object, e As KeyEventArgs) Handles cbEmp.KeyDown
-        Dim key As Keys = e.KeyData
-
-        Select Case key
+        Select Case e.KeyData
             ' Enter moves focus to Asignar, so a second Enter presses it.
             Case Keys.Return
                 btnAgre.Focus()

@@ -16,7 +16,7 @@ Public Class scrAltacontador
 
 
         Try
-            conexion_Global()
+            Conexion_Global()
             _conexion.Open()
 
             ' Any returned row counts as a duplicate. If this query fails, nothing is stored.
@@ -42,7 +42,7 @@ Public Class scrAltacontador
         End If
 
         Try
-            conexion_Global()
+            Conexion_Global()
             _conexion.Open()
 
             Dim cmd = New MySqlCommand("insert into contador(nombre) values (@nombre)", _conexion)
@@ -61,7 +61,7 @@ Public Class scrAltacontador
         ' here is the VB default instance.
         Form1.cbContador.Items.Clear()
         Try
-            conexion_Global()
+            Conexion_Global()
             _conexion.Open()
 
             Dim cmd = New MySqlCommand("select * from contador", _conexion)

@@ -114,34 +114,30 @@ Public Class scrDetalle
             Else
                 ToolStripButton2.Visible = True
             End If
-            Dim YaPago As Boolean = False
             Try
                 Conexion_Global()
                 _conexion.Open()
                 ' The month is matched by the Spanish name written into column 1 above, so
                 ' cobros.mes holds names. The name replacement must stay ahead of this query.
-                Dim comand = New MySqlCommand("select * from cobros where id_empresa = @id_empresa and mes = @mes and anio  = @anio and estado = 'Pagado'", _conexion)
-                comand.Parameters.AddWithValue("@id_empresa", lblid.Text)
-                comand.Parameters.AddWithValue("@mes", row.Cells(1).Value.ToString)
-                comand.Parameters.AddWithValue("@anio", row.Cells(0).Value.ToString)
-                Dim reade As MySqlDataReader = comand.ExecuteReader()
+                Dim comando = New MySqlCommand("select * from cobros where id_empresa = @id_empresa and mes = @mes and anio  = @anio and estado = 'Pagado'", _conexion)
+                comando.Parameters.AddWithValue("@id_empresa", lblid.Text)
+                comando.Parameters.AddWithValue("@mes", row.Cells(1).Value.ToString)
+                comando.Parameters.AddWithValue("@anio", row.Cells(0).Value.ToString)
+                Dim reader As MySqlDataReader = comando.ExecuteReader()
                 ' A cancelled payment stays in cobros with another estado, so only rows still
                 ' marked Pagado flip the month to Pagado.
-                While reade.Read()
-                    YaPago = True
-                    If YaPago Then
-                        row.Cells(3).Value = "Pagado"
-                        ' Each read has its own Try, so a NULL cantidad or nota leaves only its
-                        ' own cell empty.
-                        Try
-                            row.Cells(5).Value = reade.GetString("cantidad")
-                        Catch ex As Exception
-                        End Try
-                        Try
-                            row.Cells(6).Value = reade.GetString("nota")
-                        Catch ex As Exception
-                        End Try
-                    End If
+                While reader.Read()
+                    row.Cells(3).Value = "Pagado"
+                    ' Each read has its own Try, so a NULL cantidad or nota leaves only its
+                    ' own cell empty.
+                    Try
+                        row.Cells(5).Value = reader.GetString("cantidad")
+                    Catch ex As Exception
+                    End Try
+                    Try
+                        row.Cells(6).Value = reader.GetString("nota")
+                    Catch ex As Exception
+                    End Try
                 End While
             Catch ex As MySqlException
                 MessageBox.Show(ex.Message, "Punto de Venta (C) 2016", MessageBoxButtons.OK, MessageBoxIcon.Error)

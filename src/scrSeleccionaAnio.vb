@@ -32,15 +32,15 @@ Public Class scrSeleccionaAnio
                 conexion_Globalfb()
                 _conexionfb.Open()
                 Dim comandorfc As FbCommand = New FbCommand("SELECT * FROM DATOS_EMPRESA", _conexionfb)
-                Dim REaderrfc As FbDataReader = comandorfc.ExecuteReader
-                Do While REaderrfc.Read
+                Dim readerrfc As FbDataReader = comandorfc.ExecuteReader
+                Do While readerrfc.Read
                     ' Column 17 of DATOS_EMPRESA holds the tax ID. If there are several rows, the
                     ' last one wins. Spaces are removed because the value goes into folder names,
                     ' file names and the RFC attribute.
-                    rfc = REaderrfc.GetString(16)
+                    rfc = readerrfc.GetString(16)
                     rfc = rfc.Replace(" ", "")
                 Loop
-                REaderrfc.Close()
+                readerrfc.Close()
             Catch ex As Exception
                 ' A Firebird error stops the export before anything is written.
                 MessageBox.Show(ex.Message, "ContaGo (C) 2017", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -143,14 +143,14 @@ Public Class scrSeleccionaAnio
                         _conexionfb.Open()
                         ' The procedure takes the month's first and last day as "yyyy-mm-dd"
                         ' strings. It is opened and closed once per month.
-                        Dim loadcomand As FbCommand = New FbCommand("select * from BALANZAMARIO (@fechainicio, @fechafinal);", _conexionfb)
-                        loadcomand.Parameters.AddWithValue("@fechainicio", fechainicio)
-                        loadcomand.Parameters.AddWithValue("@fechafinal", fechafinal)
-                        Dim reaload As FbDataReader = loadcomand.ExecuteReader
-                        Do While reaload.Read = True
-                            dgvSum.Rows.Add(reaload.GetString(0), reaload.GetString(1), reaload.GetString(2), reaload.GetDecimal(3), reaload.GetDecimal(4), reaload.GetDecimal(5), reaload.GetDecimal(6))
+                        Dim comandobalanza As FbCommand = New FbCommand("select * from BALANZAMARIO (@fechainicio, @fechafinal);", _conexionfb)
+                        comandobalanza.Parameters.AddWithValue("@fechainicio", fechainicio)
+                        comandobalanza.Parameters.AddWithValue("@fechafinal", fechafinal)
+                        Dim readerbalanza As FbDataReader = comandobalanza.ExecuteReader
+                        Do While readerbalanza.Read = True
+                            dgvSum.Rows.Add(readerbalanza.GetString(0), readerbalanza.GetString(1), readerbalanza.GetString(2), readerbalanza.GetDecimal(3), readerbalanza.GetDecimal(4), readerbalanza.GetDecimal(5), readerbalanza.GetDecimal(6))
                         Loop
-                        reaload.Close()
+                        readerbalanza.Close()
                     Catch ex As Exception
                         MessageBox.Show(ex.Message, "Punto de Venta (C) 2018",
                                         MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -245,12 +245,12 @@ Public Class scrSeleccionaAnio
                 conexion_Globalfb()
                 _conexionfb.Open()
                 Dim comandorfc As FbCommand = New FbCommand("SELECT * FROM DATOS_EMPRESA", _conexionfb)
-                Dim REaderrfc As FbDataReader = comandorfc.ExecuteReader
-                Do While REaderrfc.Read
-                    rfc = REaderrfc.GetString(16)
+                Dim readerrfc As FbDataReader = comandorfc.ExecuteReader
+                Do While readerrfc.Read
+                    rfc = readerrfc.GetString(16)
                     rfc = rfc.Replace(" ", "")
                 Loop
-                REaderrfc.Close()
+                readerrfc.Close()
             Catch ex As Exception
                 ' A Firebird error stops the export before anything is written.
                 MessageBox.Show(ex.Message, "ContaGo (C) 2017", MessageBoxButtons.OK, MessageBoxIcon.Error)
