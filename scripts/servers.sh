@@ -16,8 +16,12 @@ wait_for() { i=0; until eval "$1" >/dev/null 2>&1; do i=$((i+1)); [ $i -gt 60 ] 
 
 if ! mysqladmin ping >/dev/null 2>&1; then
   mkdir -p /run/mysqld && chown mysql:mysql /run/mysqld
-  setsid mysqld_safe >/dev/null 2>&1 < /dev/null &
-  wait_for "mysqladmin ping" MariaDB
+  # mysqld_safe gives up while a server that was just killed still locks the data files: start it until it answers.
+  i=0
+  until mysqladmin ping >/dev/null 2>&1; do
+    pgrep -x mysqld_safe >/dev/null || { setsid mysqld_safe >/dev/null 2>&1 < /dev/null & }
+    i=$((i+1)); [ $i -gt 60 ] && { echo "MariaDB did not start"; exit 1; }; sleep 1
+  done
 fi
 mysql -e "ALTER USER root@localhost IDENTIFIED VIA mysql_native_password USING PASSWORD('$MYPASS') OR unix_socket"
 [ "$1" = reset ] && mysql -e "DROP DATABASE IF EXISTS config_conta"
