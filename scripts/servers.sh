@@ -12,16 +12,12 @@ if ! command -v mono >/dev/null || ! command -v mysqld >/dev/null || ! command -
   DEBIAN_FRONTEND=noninteractive apt-get install -y -q mono-complete mariadb-server firebird3.0-server xvfb
 fi
 
-wait_for() { i=0; until eval "$1" >/dev/null 2>&1; do i=$((i+1)); [ $i -gt 60 ] && { echo "$2 did not start"; exit 1; }; sleep 1; done; }
+wait_for() { i=0; until eval "$1" >/dev/null 2>&1; do eval "$3"; i=$((i+1)); [ $i -gt 60 ] && { echo "$2 did not start"; exit 1; }; sleep 1; done; }
 
 if ! mysqladmin ping >/dev/null 2>&1; then
   mkdir -p /run/mysqld && chown mysql:mysql /run/mysqld
   # mysqld_safe gives up while a server that was just killed still locks the data files: start it until it answers.
-  i=0
-  until mysqladmin ping >/dev/null 2>&1; do
-    pgrep -x mysqld_safe >/dev/null || { setsid mysqld_safe >/dev/null 2>&1 < /dev/null & }
-    i=$((i+1)); [ $i -gt 60 ] && { echo "MariaDB did not start"; exit 1; }; sleep 1
-  done
+  wait_for "mysqladmin ping" MariaDB "pgrep -x mysqld_safe >/dev/null || { setsid mysqld_safe >/dev/null 2>&1 < /dev/null & }"
 fi
 mysql -e "ALTER USER root@localhost IDENTIFIED VIA mysql_native_password USING PASSWORD('$MYPASS') OR unix_socket"
 [ "$1" = reset ] && mysql -e "DROP DATABASE IF EXISTS config_conta"
